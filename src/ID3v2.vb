@@ -255,10 +255,10 @@ Public Class ID3v2
                 Catch ex As Exception
                     'On a character set problem, odds are that skipping this correction isn't critical
                 End Try
-                ' Nulls in a comment become ":" so a description and its text survive the cut at
-                ' the first null below.
+                ' Nulls inside a comment become ":" so a description and its text survive the cut
+                ' at the first null below; the closing null is dropped first.
                 If strID3Name = m_ID3TagNames.Comment AndAlso strValue.IndexOf(ControlChars.NullChar) >= 0 Then
-                    strValue = strValue.Replace(ControlChars.NullChar, ":"c)
+                    strValue = strValue.TrimEnd(ControlChars.NullChar).Replace(ControlChars.NullChar, ":"c)
                 End If
                 ' Cuts at the first null, which removes the closing null counted in the frame
                 ' size.

@@ -11,6 +11,37 @@ Public Class Renaming
 
 #End Region
 
+#Region " Modes "
+
+    ''' <summary>
+    ''' The values are the intChangeCase numbers that ChangeNameGlobal reads.
+    ''' </summary>
+    Public Enum CapitalizeNameMode
+        NoChange
+        FirstLetter
+        EveryWord
+    End Enum
+
+    ''' <summary>
+    ''' The values are the intUseRenamingRules numbers that ChangeNameGlobal reads.
+    ''' </summary>
+    Public Enum CaseMode
+        NoChange
+        IgnoreCase
+        RespectCase
+    End Enum
+
+    ''' <summary>
+    ''' The values are the intChangeRemixes numbers that NewFileFromFile reads.
+    ''' </summary>
+    Public Enum RenameRemixMode
+        NoChange
+        ToRemix
+        ToEmpty
+    End Enum
+
+#End Region
+
     Friend Sub New(ByVal objMyAppl As Application)
         FU = New FileUtilities
         MyAppl = objMyAppl

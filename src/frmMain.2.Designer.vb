@@ -379,6 +379,7 @@ Partial Class frmMain
         'mnuToolsUseExample
         '
         Me.mnuToolsUseExample.Checked = True
+        Me.mnuToolsUseExample.CheckOnClick = True
         Me.mnuToolsUseExample.CheckState = System.Windows.Forms.CheckState.Checked
         Me.mnuToolsUseExample.Name = "mnuToolsUseExample"
         Me.mnuToolsUseExample.Size = New System.Drawing.Size(291, 22)

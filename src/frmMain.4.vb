@@ -528,8 +528,8 @@ Partial Friend Class frmMain
 
                     Case tabFileToDir.Text
                         Try
-                            ' Same choice as GetOriginalFileName, except that an empty list gives
-                            ' the sample path instead of an empty name.
+                            ' Same choice as GetOriginalFileName; an empty list gives the sample
+                            ' path.
                             If lvwFiles.Items.Count = 0 Then
                                 strPreFileName = "C:\My Music\Full Albums\Roxette - Look Sharp (1990) - 13 Look Sharp.mp3"
                             ElseIf lvwFiles.SelectedItems.Count > 0 Then
@@ -669,13 +669,10 @@ Partial Friend Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Returns the path whose conversion is previewed.
+    ''' Returns the path whose conversion is previewed. An empty list throws, and the callers
+    ''' then preview their sample path.
     ''' </summary>
     Private Function GetOriginalFileName() As String
-        If lvwFiles.Items.Count = 0 Then
-            Return String.Empty
-        End If
-
         ' The first selected item wins, otherwise the first item. The value is the Tag (the path
         ' on disk), not the displayed text, which may show a preview.
         If lvwFiles.SelectedItems.Count > 0 Then

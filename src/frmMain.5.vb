@@ -588,7 +588,7 @@ Partial Class frmMain
             blnDeleteText = Me.chkAdvancedDeleteText.Checked
 
             blnInsertText = Me.chkAdvancedInsertText.Checked
-            intNthInstance = Me.numAdvancedNthInstance.Value
+            intNthInstance = IIf(Me.chkAdvancedOnlyNthInstance.Checked, Me.numAdvancedNthInstance.Value, 0)
             intDeleteFrom = Me.numAdvancedDeleteFrom.Value
             intDeleteLength = Me.numAdvancedDeleteLength.Value
             intInsertPos = Me.numAdvancedInsertPos.Value

@@ -120,6 +120,8 @@ Partial Class frmMain
     Dim SY As SysUtilities
     Dim FU As FileUtilities
     Dim Ren As Renaming
+    ' Set on the first activation, so the version check runs once.
+    Dim ActivatedBefore As Boolean
 
 
 #Region "Initializing and closing"
