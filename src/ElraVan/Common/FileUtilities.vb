@@ -15,17 +15,22 @@ Public Class FileUtilities
 
 #Region "Reading and writing"
     Public Function GetFirstBytesFromFile(ByVal strFileName As String, ByVal intCount As Integer) As String
-        Using objStream As New FileStream(strFileName, FileMode.Open, FileAccess.Read)
-            Dim arrBytes(CInt(Math.Min(intCount, objStream.Length)) - 1) As Byte
-            objStream.Read(arrBytes, 0, arrBytes.Length)
-            Return objByteEncoding.GetString(arrBytes)
-        End Using
+        Return ReadBytes(strFileName, intCount, False)
     End Function
 
     Public Function GetLastBytesFromFile(ByVal strFileName As String, ByVal intCount As Integer) As String
+        Return ReadBytes(strFileName, intCount, True)
+    End Function
+
+    ''' <summary>
+    ''' The first or, with blnFromEnd, the last intCount bytes, or the whole file when shorter.
+    ''' </summary>
+    Private Function ReadBytes(ByVal strFileName As String, ByVal intCount As Integer, ByVal blnFromEnd As Boolean) As String
         Using objStream As New FileStream(strFileName, FileMode.Open, FileAccess.Read)
             Dim arrBytes(CInt(Math.Min(intCount, objStream.Length)) - 1) As Byte
-            objStream.Seek(-arrBytes.Length, SeekOrigin.End)
+            If blnFromEnd Then
+                objStream.Seek(-arrBytes.Length, SeekOrigin.End)
+            End If
             objStream.Read(arrBytes, 0, arrBytes.Length)
             Return objByteEncoding.GetString(arrBytes)
         End Using
