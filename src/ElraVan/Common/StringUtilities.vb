@@ -1,7 +1,7 @@
 Namespace Global.ElraVan.Common
 
 ''' <summary>
-''' Text and path helpers. Paths are split on "\", as every caller builds them.
+''' Text and path helpers. Paths are split on "\", as every caller builds them (and on a later "/").
 ''' </summary>
 Public Class StringUtilities
 
