@@ -692,7 +692,7 @@ Partial Friend Class frmMain
             Dim strFiles() As String = selFiles.OpenFiles()
             For Each strFileName In strFiles
                 'Only add full paths
-                If InStr(strFileName, ":") > 0 Then
+                If Path.IsPathRooted(strFileName) Then
                     AddToFileList(strFileName, lvwFiles)
                 End If
             Next
