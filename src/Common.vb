@@ -99,6 +99,10 @@ Public Class Compression
             strExecute = MyAppl.Uncompress.RAR
         ElseIf (FU.IsRealZipFile(strCompressedFileName)) Then
             strExecute = MyAppl.Uncompress.ZIP
+        ElseIf (FU.IsRealExeFile(strCompressedFileName)) Then
+            ' A self-extracting archive goes to the RAR command, whose WinRAR default also opens
+            ' the zip kind.
+            strExecute = MyAppl.Uncompress.RAR
         End If
 
         strExecute = SubstituteQuotedArgument(strExecute, "TheCompressedFile", strCompressedFileName)

@@ -203,6 +203,8 @@ Friend Class ID3Detection
                     End If
 
                     lngPos = Microsoft.VisualBasic.InStrRev(curCurrentRow.Column1, strEndBefore, lngPos2 - 1)
+                    ' A literal at position 1 leaves no room for a candidate, which ends the loop.
+                    lngPos2 = 0
                     If lngPos > 1 Then
                         lngPos2 = Microsoft.VisualBasic.InStrRev(curCurrentRow.Column1, strStringToRemove, lngPos - 1)
                         If lngPos2 > 0 Then lngPos2 = lngPos2 + Microsoft.VisualBasic.Len(strStringToRemove)
@@ -232,7 +234,10 @@ Friend Class ID3Detection
                 curNewManualRow = New TwoCloumnsRow()
                 curNewManualRow.Column1 = Microsoft.VisualBasic.Right(strFileName, Microsoft.VisualBasic.Len(strFileName) - Microsoft.VisualBasic.Len(curCurrentRow.Column1 & strStringToRemove & strWorkingFileName & strEndBefore))
                 curNewManualRow.Column2 = Microsoft.VisualBasic.Right(strAfterTrack, Microsoft.VisualBasic.Len(strAfterTrack) - Microsoft.VisualBasic.Len(strEndBefore))
-                CreateMatrixFromFilenameAndID3Detection.Add(curNewManualRow, , , 2)
+                ' With Track first or last in the format, the row before or after it is empty and
+                ' is left out.
+                If curNewManualRow.Column1 & curNewManualRow.Column2 <> "" Then CreateMatrixFromFilenameAndID3Detection.Add(curNewManualRow, , , 2)
+                If curCurrentRow.Column1 & curCurrentRow.Column2 = "" Then CreateMatrixFromFilenameAndID3Detection.Remove(1)
 
             End If
         End If
@@ -263,9 +268,10 @@ Friend Class ID3Detection
                 ' Split filename and ID3 string detection
                 arrStringsID3Info = Microsoft.VisualBasic.Split(curCurrentRow.Column2, strTagContent, 2)
 
-                ' If the separator is missing from the file name, the row keeps two tags in
-                ' Column2. AllTagsAreValid then rejects it, so the whole format fails.
-                If Microsoft.VisualBasic.InStr(curCurrentRow.Column1, strTagContent) > 0 Then
+                ' If the separator is empty (two tags side by side) or missing from the file name,
+                ' the row keeps two tags in Column2. AllTagsAreValid then rejects it, so the whole
+                ' format fails.
+                If strTagContent <> "" AndAlso Microsoft.VisualBasic.InStr(curCurrentRow.Column1, strTagContent) > 0 Then
                     ' Split file name to detect ID3 tags
                     arrStringsFilename = Microsoft.VisualBasic.Split(curCurrentRow.Column1, strTagContent, 2)
 

@@ -111,9 +111,9 @@ Public Class ID3v2
         Try
             'Get ID3v2 Tag from file
             id3OldTag = GetID3v2TagFromFile(strFile)
-            ' Empty means none of the twelve fields could be read. The whole file is then kept
-            ' behind the new tag.
-            If IsTagEmpty(id3OldTag) Then
+            ' Empty means none of the twelve fields could be read. Without an ID3 header the whole
+            ' file is then kept behind the new tag.
+            If IsTagEmpty(id3OldTag) AndAlso FU.GetFirstBytesFromFile(strFile, 3) <> "ID3" Then
                 'No Tags in file, prepend the new tag
                 'Get the file size in bytes
                 Dim strNewID3 = CreateNewID3String(id3NewTag)
@@ -222,9 +222,9 @@ Public Class ID3v2
                         'Get value from tag
                         strValue = Mid(strID3V2String, intTagStart + 7, intTagLen - 1)
                     Case ID3Version.Version230, ID3Version.Version240
-                        ' A v2.3/v2.4 frame header is 4 ID bytes, 4 size bytes and 2 flag bytes;
-                        ' +11 and -1 again skip the encoding byte.
-                        intTagLen = NumberUtilities.ByteStringToLong(Mid(strID3V2String, intTagStart + 4, 4))
+                        ' A v2.3/v2.4 frame header is 4 ID bytes, 4 size bytes (7 bits a byte in
+                        ' v2.4) and 2 flag bytes; +11 and -1 again skip the encoding byte.
+                        intTagLen = NumberUtilities.NBitByteStringToLong(Mid(strID3V2String, intTagStart + 4, 4), If(p_Version = ID3Version.Version240, 7, 8))
                         'Get value from tag
                         strValue = Mid(strID3V2String, intTagStart + 11, intTagLen - 1)
                 End Select

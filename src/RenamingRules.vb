@@ -616,22 +616,23 @@ Public Class Renaming
         End If
         If blnForceExtToMP3 Then
             ' Keeps everything up to the last dot in the full name and puts "mp3" after it, so
-            ' "Song.MP3" and "Song.wav" both end as "Song.mp3".
+            ' "Song.MP3" and "Song.wav" both end as "Song.mp3"; a file name with no dot gets one.
+            If InStr(StringUtilities.ExtractFilename(strMyNewName), ".") = 0 Then strMyNewName = strMyNewName & "."
             strMyNewName = Left(strMyNewName, InStrRev(strMyNewName, ".")) & "mp3"
         End If
 
         Dim blnUseBracket As Boolean
         If intChangeRemixes <> 0 Then
-            ' Only 1 means parentheses to brackets. Any other value, including 0, leaves
-            ' blnUseBracket False, and the calls below still run and turn brackets into
-            ' parentheses.
+            ' Only 1 means parentheses to brackets; any other value but 0 turns brackets into
+            ' parentheses, and 0 leaves them.
             blnUseBracket = (intChangeRemixes = 1)
+            ' Each call converts at most one bracket pair, the one around the first match of its
+            ' word.
+            strMyNewName = ChangeRemixes(strMyNewName, blnUseBracket, "rmx")
+            strMyNewName = ChangeRemixes(strMyNewName, blnUseBracket, "mix")
+            strMyNewName = ChangeRemixes(strMyNewName, blnUseBracket, "version")
+            strMyNewName = ChangeRemixes(strMyNewName, blnUseBracket, "edit")
         End If
-        ' Each call converts at most one bracket pair, the one around the first match of its word.
-        strMyNewName = ChangeRemixes(strMyNewName, blnUseBracket, "rmx")
-        strMyNewName = ChangeRemixes(strMyNewName, blnUseBracket, "mix")
-        strMyNewName = ChangeRemixes(strMyNewName, blnUseBracket, "version")
-        strMyNewName = ChangeRemixes(strMyNewName, blnUseBracket, "edit")
 
         Return strMyNewName
     End Function

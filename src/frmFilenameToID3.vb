@@ -60,7 +60,8 @@ Partial Public Class frmFilenameToID3
         ' A click raises a step event and then EndScroll. EndScroll would fall into the move-up
         ' branch and move the entry again.
         If e.Type = ScrollEventType.EndScroll Then Exit Sub
-        If e.NewValue > VScrollBar1.Value Then
+        ' At the highest value the down arrow leaves the value as it is.
+        If e.NewValue > VScrollBar1.Value OrElse e.Type = ScrollEventType.SmallIncrement Then
             ' Move down
             s = DirectCast(lstID3Format.SelectedItem, String)
             ' With duplicate strings, the first copy is the one moved.

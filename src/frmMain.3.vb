@@ -98,12 +98,10 @@ Partial Friend Class frmMain
             ActivatedBefore = True
             Try
                 Cursor.Current = Cursors.WaitCursor
-                ' DoEvents lets the wait cursor appear before the check work starts on this
-                ' thread.
+                ' DoEvents lets the wait cursor appear before the check thread starts.
                 System.Windows.Forms.Application.DoEvents()
                 Dim objVersionCheck As New ElraVan.Common.VersionCheck
                 Dim Thread1 As System.Threading.Thread = New Thread(AddressOf objVersionCheck.ScheduleCheckNewVersion)
-                objVersionCheck.ScheduleCheckNewVersion()
                 ' A background thread does not keep the process alive, so closing the form
                 ' never waits for the check to finish.
                 Thread1.IsBackground = True

@@ -699,6 +699,7 @@ Partial Friend Class frmMain
             ResizeListView(lvwFiles)
         Catch ex As Exception
             Dim strMsg As String = String.Format("{0}.{1}: {2}", Me.GetType.FullName, System.Reflection.MethodInfo.GetCurrentMethod.Name, ex.Message)
+            MsgBox(strMsg)
         Finally
             Me.Cursor = Cursors.Default
         End Try
@@ -719,7 +720,7 @@ Partial Friend Class frmMain
             ResizeListView(lvwFiles)
         Catch ex As Exception
             Dim strMsg As String = String.Format("{0}.{1}: {2}", Me.GetType.FullName, System.Reflection.MethodInfo.GetCurrentMethod.Name, ex.Message)
-            ' Unlike cmdAddFiles_Click, a failure here is shown to the user.
+            ' As in cmdAddFiles_Click, a failure here is shown to the user.
             MsgBox(strMsg)
         Finally
             Me.Cursor = Cursors.Default

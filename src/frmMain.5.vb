@@ -379,6 +379,8 @@ Partial Class frmMain
         'Specifies if renaming has to be done after compression
         Dim blnUnzipFile As Boolean
         Dim strTempCompressedFile As String
+        'Whether the extracted file takes the archive's own name
+        Dim blnSameName As Boolean
 
         Try
             'Instantiate Compression object
@@ -453,36 +455,42 @@ Partial Class frmMain
                     'Unzip file before renaming
                     strTempCompressedFile = cmpCompressionHandler.UncompressFile(fiTempFileInfo.OriginalFileName)
 
-                    'Rename uncompressed file
-                    fiTempFileInfo.NewFileName = Ren.NewFileFromFile(strTempCompressedFile, blnPreserveUnderscores, blnExtendMinus, intCapitalize, blnLowerCaseExtension, blnForceExtensionToMP3, intUseRules, intRenameRemixes, blnUseID3, strID3ToFileNameFormat)
+                    Try
+                        'Rename uncompressed file
+                        fiTempFileInfo.NewFileName = Ren.NewFileFromFile(strTempCompressedFile, blnPreserveUnderscores, blnExtendMinus, intCapitalize, blnLowerCaseExtension, blnForceExtensionToMP3, intUseRules, intRenameRemixes, blnUseID3, strID3ToFileNameFormat)
 
-                    If Not blnPreview Then
-                        'Save Changes
+                        If Not blnPreview Then
+                            'Save Changes
 
-                        'Delete compressed file
-                        File.Delete(fiTempFileInfo.OriginalFileName)
+                            'Delete compressed file: first only when the extracted file takes its
+                            'name, else once the extracted file has its new name
+                            blnSameName = (String.Compare(StringUtilities.ExtractFilename(fiTempFileInfo.NewFileName), StringUtilities.ExtractFilename(fiTempFileInfo.OriginalFileName), True) = 0)
+                            If blnSameName Then File.Delete(fiTempFileInfo.OriginalFileName)
 
-                        'Try to rename file
-                        Try
-                            ' NewFileName was built from the extracted file's path, so only its
-                            ' file name part is kept and joined to the archive's folder; the
-                            ' extracted file is moved next to where the archive was, not left in
-                            ' the extraction folder.
-                            RenameFile(strTempCompressedFile, StringUtilities.ExtractPath(fiTempFileInfo.OriginalFileName) & StringUtilities.ExtractFilename(fiTempFileInfo.NewFileName))
+                            'Try to rename file
+                            Try
+                                ' NewFileName was built from the extracted file's path, so only its
+                                ' file name part is kept and joined to the archive's folder; the
+                                ' extracted file is moved next to where the archive was, not left in
+                                ' the extraction folder.
+                                RenameFile(strTempCompressedFile, StringUtilities.ExtractPath(fiTempFileInfo.OriginalFileName) & StringUtilities.ExtractFilename(fiTempFileInfo.NewFileName))
+                                If Not blnSameName Then File.Delete(fiTempFileInfo.OriginalFileName)
 
+                                'Add file to listview
+                                AddNewFileNameToListview(StringUtilities.ExtractPath(fiTempFileInfo.OriginalFileName) & StringUtilities.ExtractFilename(fiTempFileInfo.NewFileName), i, False, blnPreview)
+                            Catch
+                                'Add original file to listview
+                                AddNewFileNameToListview(fiTempFileInfo.OriginalFileName, i, False, blnPreview)
+                            End Try
+                        Else
                             'Add file to listview
                             AddNewFileNameToListview(StringUtilities.ExtractPath(fiTempFileInfo.OriginalFileName) & StringUtilities.ExtractFilename(fiTempFileInfo.NewFileName), i, False, blnPreview)
-                        Catch
-                            'Add original file to listview
-                            AddNewFileNameToListview(fiTempFileInfo.OriginalFileName, i, False, blnPreview)
-                        End Try
-                    Else
-                        'Add file to listview
-                        AddNewFileNameToListview(StringUtilities.ExtractPath(fiTempFileInfo.OriginalFileName) & StringUtilities.ExtractFilename(fiTempFileInfo.NewFileName), i, False, blnPreview)
-                    End If
+                        End If
 
-                    'Delete uncompressed directory
-                    cmpCompressionHandler.DeleteUncompressDir()
+                    Finally
+                        'Delete uncompressed directory
+                        cmpCompressionHandler.DeleteUncompressDir()
+                    End Try
                 Else
                     'Rename original file
                     fiTempFileInfo.NewFileName = Ren.NewFileFromFile(fiTempFileInfo.OriginalFileName, blnPreserveUnderscores, blnExtendMinus, intCapitalize, blnLowerCaseExtension, blnForceExtensionToMP3, intUseRules, intRenameRemixes, blnUseID3, strID3ToFileNameFormat)

@@ -23,6 +23,20 @@ Public Class ID3Tests
     End Sub
 
     <Fact>
+    Public Sub FormatsWithTheTrackAtAnEndOrTagsSideBySideAreHandled()
+        Dim objDetection As New ID3Detection(New Application With {.ID3DetectionFormats = {"<Track> - <Title>", "<Artist> - <Track>"}})
+        Dim tagFirst As ID3v2.ID3v2Tag = objDetection.GenerateID3TagFromFileName("C:\My Music\07 - Thunderstruck.mp3")
+        Assert.Equal({"07", "Thunderstruck"}, {tagFirst.ID3v2Track, tagFirst.ID3v2Title})
+        Dim tagLast As ID3v2.ID3v2Tag = objDetection.GenerateID3TagFromFileName("C:\My Music\AC-DC - 07.mp3")
+        Assert.Equal({"AC-DC", "07"}, {tagLast.ID3v2Artist, tagLast.ID3v2Track})
+
+        ' A name that starts with the separator, and two tags with nothing between them, match
+        ' no format.
+        objDetection = New ID3Detection(New Application With {.ID3DetectionFormats = {"<Artist> - <Track> - <Title>", "<Artist><Title>"}})
+        Assert.Null(objDetection.GenerateID3TagFromFileName("C:\My Music\ - AC-DC - Thunderstruck.mp3").ID3v2Artist)
+    End Sub
+
+    <Fact>
     Public Sub TheDetectionFormatDialogStoresTheListedFormats()
         Dim objApplication As New Application With {.ID3DetectionFormats = {"<Artist> - <Title>"}}
         Using frm As New frmFilenameToID3(objApplication)
@@ -47,7 +61,9 @@ Public Class ID3Tests
     Public Sub WrittenTagsAreReadBackAndTheAudioIsKept()
         Dim strFile As String = NewTempFolder() & "\song.mp3"
         Dim arrAudio As Byte() = {&HFF, &HFB, &H90, 0, 1, 2, &H80, 255, 254, 0, 73, 68, 51}
-        MakeFile(strFile, arrAudio)
+        ' The file starts with a tag that holds only a frame outside the twelve fields (TBPM).
+        Dim arrOldTag As Byte() = {73, 68, 51, 3, 0, 0, 0, 0, 0, 14, 84, 66, 80, 77, 0, 0, 0, 4, 0, 0, 0, 49, 50, 48}
+        MakeFile(strFile, arrOldTag.Concat(arrAudio).ToArray())
         Dim objID3 As New ID3v2
         Dim tagNew As New ID3v2.ID3v2Tag With {.ID3v2Artist = "Roxette", .ID3v2Title = "The Look", .ID3v2Album = "Look Sharp", _
             .ID3v2Track = "13", .ID3v2Year = "1988", .ID3v2Comment = "Hit", .ID3v2Url = "http://localhost/", .ID3v2EncodedBy = "Me"}
@@ -64,6 +80,20 @@ Public Class ID3Tests
             Assert.Equal(arrAudio, arrAll.Skip(arrAll.Length - arrAudio.Length))
             Assert.Equal(arrAll.Length - 10 - arrAudio.Length, (arrAll(6) << 21) Or (arrAll(7) << 14) Or (arrAll(8) << 7) Or arrAll(9))
         Next
+    End Sub
+
+    <Fact>
+    Public Sub Version24FrameSizesAreReadSevenBitsAByte()
+        Dim strFile As String = NewTempFolder() & "\song.mp3"
+        Dim strTitle As New String("x"c, 200)
+        ' Header and frame sizes 7 bits a byte: the tag 229 = 1*128+101, TIT2 201 = 1*128+73.
+        Dim strTag As String = "ID3" & ChrW(4) & ChrW(0) & ChrW(0) & ChrW(0) & ChrW(0) & ChrW(1) & ChrW(101) & _
+            "TIT2" & ChrW(0) & ChrW(0) & ChrW(1) & ChrW(73) & ChrW(0) & ChrW(0) & ChrW(0) & strTitle & _
+            "TPE1" & ChrW(0) & ChrW(0) & ChrW(0) & ChrW(8) & ChrW(0) & ChrW(0) & ChrW(0) & "Roxette"
+        MakeFile(strFile, Text.Encoding.GetEncoding(28591).GetBytes(strTag & ChrW(&HFF) & ChrW(&HFB)))
+
+        Dim tagRead As ID3v2.ID3v2Tag = New ID3v2().GetID3v2TagFromFile(strFile)
+        Assert.Equal({strTitle, "Roxette"}, {tagRead.ID3v2Title, tagRead.ID3v2Artist})
     End Sub
 
 End Class

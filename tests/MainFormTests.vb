@@ -150,7 +150,8 @@ Public Class MainFormTests
     Public Sub UnpackAndRenameReplacesTheArchiveWithItsRenamedContent()
         Dim strFolder As String = NewTempFolder()
         Dim arrSong As Byte() = {9, 8, 7, 6, 5, 4, 3, 2, 1}
-        Using objZip As New ZipArchive(File.Create(strFolder & "\roxette_-_the_look.zip"), ZipArchiveMode.Create)
+        Dim objZipBytes As New MemoryStream
+        Using objZip As New ZipArchive(objZipBytes, ZipArchiveMode.Create)
             Using objEntry As Stream = objZip.CreateEntry("track01.mp3").Open()
                 objEntry.Write(arrSong, 0, arrSong.Length)
             End Using
@@ -158,20 +159,37 @@ Public Class MainFormTests
                 objEntry.WriteByte(1)
             End Using
         End Using
+        Dim arrZip As Byte() = objZipBytes.ToArray()
 
-        Dim objApplication As New Application
-        Dim frm As frmMain = ShowMainForm(objApplication)
-        objApplication.Uncompress.ZIP = """/usr/bin/unzip"" -o ""TheCompressedFile"" -d ""MP3RenameTempDir"""
-        frm.tabGeneralSelection.SelectedTab = frm.tabRename
-        frm.chkRenameUnzip.Checked = True
-        frm.chkUnderScoreToSpace.Checked = True
-        DropOnFileList(frm, strFolder)
-        frm.cmdRenameRename.PerformClick()
+        ' A zip archive, a self-extracting one (the same behind "MZ"), which goes to the RAR
+        ' command, one whose content takes its own name, then the first again, whose new name is
+        ' taken by then.
+        Dim arrArchives As String() = {"\roxette_-_the_look.zip", "\joyride.exe", "\look.mp3", "\roxette_-_the_look.zip"}
+        For intCase As Integer = 0 To 3
+            Dim strArchive As String = arrArchives(intCase)
+            MakeFile(strFolder & strArchive, If(strArchive.EndsWith(".exe"), {CByte(AscW("M")), CByte(AscW("Z"))}.Concat(arrZip).ToArray(), arrZip))
+            Dim objApplication As New Application
+            Dim frm As frmMain = ShowMainForm(objApplication)
+            objApplication.Uncompress.ZIP = """/usr/bin/unzip"" -o ""TheCompressedFile"" -d ""MP3RenameTempDir"""
+            objApplication.Uncompress.RAR = objApplication.Uncompress.ZIP
+            frm.tabGeneralSelection.SelectedTab = frm.tabRename
+            frm.chkRenameUnzip.Checked = True
+            frm.chkUnderScoreToSpace.Checked = True
+            DropOnFileList(frm, strFolder & strArchive)
+            Assert.Equal(If(intCase = 3, 1, 0), ClickClosingMessageBoxes(frm.cmdRenameRename))
 
-        Assert.Equal({strFolder & "\roxette - the look.mp3"}, ListedPaths(frm))
-        Assert.Equal(arrSong, File.ReadAllBytes(strFolder & "\roxette - the look.mp3"))
-        Assert.False(File.Exists(strFolder & "\roxette_-_the_look.zip"))
-        Assert.False(Directory.Exists(ElraVan.Common.StringUtilities.ExtractPath(System.Windows.Forms.Application.ExecutablePath) & "UnpackTemp"))
+            Dim strNew As String = strFolder & Replace(Replace(Replace(strArchive, "_", " "), ".zip", ".mp3"), ".exe", ".mp3")
+            Assert.Equal(arrSong, File.ReadAllBytes(strNew))
+            Assert.False(Directory.Exists(ElraVan.Common.StringUtilities.ExtractPath(System.Windows.Forms.Application.ExecutablePath) & "UnpackTemp"))
+            If intCase < 3 Then
+                Assert.Equal({strNew}, ListedPaths(frm))
+                Assert.Equal(strNew = strFolder & strArchive, File.Exists(strFolder & strArchive))
+            Else
+                ' The rename failed and said so: the archive stays, and so does the list.
+                Assert.Equal({strFolder & strArchive}, ListedPaths(frm))
+                Assert.Equal(arrZip, File.ReadAllBytes(strFolder & strArchive))
+            End If
+        Next
     End Sub
 
     <Fact>

@@ -46,6 +46,9 @@ Public Class RenamingTests
         Assert.Equal("C:\My Music\Roxette - Look sharp (club mix).mp3", _
             Ren.NewFileFromFile("C:\My Music\roxette-LOOK SHARP [club MIX].MP3", False, True, _
                 Renaming.CapitalizeNameMode.EveryWord, True, False, intNoRules, Renaming.RenameRemixMode.ToEmpty, False, ""))
+        ' Remixes left alone, and .mp3 forced onto a name with no extension.
+        Assert.Equal("C:\My.Music\Roxette - The Look [Club Mix].mp3", _
+            Ren.NewFileFromFile("C:\My.Music\Roxette - The Look [Club Mix]", False, False, intNoCase, False, True, intNoRules, Renaming.RenameRemixMode.NoChange, False, ""))
     End Sub
 
     <Fact>

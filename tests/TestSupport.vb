@@ -50,4 +50,22 @@ Friend Module TestSupport
         Return frm.lvwFiles.Items.Cast(Of ListViewItem)().Select(Function(lviItem) CStr(lviItem.Tag)).ToArray()
     End Function
 
+    ''' <summary>
+    ''' Clicks the button and closes each message box that opens meanwhile; gives how many did.
+    ''' </summary>
+    Friend Function ClickClosingMessageBoxes(ByVal cmdButton As Button) As Integer
+        Dim intClosed As Integer = 0
+        Using tmrCloser As New System.Windows.Forms.Timer With {.Interval = 200}
+            AddHandler tmrCloser.Tick, Sub()
+                                           For Each frmOpen As Form In System.Windows.Forms.Application.OpenForms.Cast(Of Form)().Where(Function(frm) frm.Modal).ToArray()
+                                               frmOpen.Close()
+                                               intClosed += 1
+                                           Next
+                                       End Sub
+            tmrCloser.Start()
+            cmdButton.PerformClick()
+        End Using
+        Return intClosed
+    End Function
+
 End Module

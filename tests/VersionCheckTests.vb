@@ -1,5 +1,6 @@
 Imports System.Net
 Imports System.Net.Sockets
+Imports System.Reflection
 Imports ElraVan.Common
 
 ''' <summary>
@@ -9,6 +10,23 @@ Imports ElraVan.Common
 Public Class VersionCheckTests
 
     Private Shared ReadOnly intPort As Integer = New Uri(System.Configuration.ConfigurationManager.AppSettings("UpdateAddress")).Port
+
+    ''' <summary>
+    ''' A thread that takes one request on the listener and, after intDelay milliseconds, answers
+    ''' it with a server error.
+    ''' </summary>
+    Private Shared Function AnswerWithAnError(ByVal objListener As TcpListener, ByVal intDelay As Integer) As Threading.Thread
+        Dim thrServer As New Threading.Thread(Sub()
+                                                  Using objClient As TcpClient = objListener.AcceptTcpClient()
+                                                      Dim arrAnswer As Byte() = Text.Encoding.ASCII.GetBytes("HTTP/1.0 500 Error" & vbCrLf & vbCrLf)
+                                                      objClient.GetStream().Read(New Byte(1023) {}, 0, 1024)
+                                                      Threading.Thread.Sleep(intDelay)
+                                                      objClient.GetStream().Write(arrAnswer, 0, arrAnswer.Length)
+                                                  End Using
+                                              End Sub)
+        thrServer.Start()
+        Return thrServer
+    End Function
 
     <Fact>
     Public Sub CheckingNowWithoutAServerRaisesTheError()
@@ -32,19 +50,35 @@ Public Class VersionCheckTests
 
             ' Due: the server is asked, and its failure stays silent.
             SaveSetting(Application.ProductName, "VersionCheck", "LastCheck", Date.Today.AddMonths(-1).ToString("yyyy-MM-dd"))
-            Dim thrServer As New Threading.Thread(Sub()
-                                                      Using objClient As TcpClient = objListener.AcceptTcpClient()
-                                                          Dim arrAnswer As Byte() = Text.Encoding.ASCII.GetBytes("HTTP/1.0 500 Error" & vbCrLf & vbCrLf)
-                                                          objClient.GetStream().Read(New Byte(1023) {}, 0, 1024)
-                                                          objClient.GetStream().Write(arrAnswer, 0, arrAnswer.Length)
-                                                      End Using
-                                                  End Sub)
-            thrServer.Start()
+            Dim thrServer As Threading.Thread = AnswerWithAnError(objListener, 0)
             objCheck.ScheduleCheckNewVersion()
             Assert.True(thrServer.Join(10000))
         Finally
             objListener.Stop()
             objCheck.SetMonthlyVersionCheck(blnMonthly)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheFirstActivationChecksWithoutHoldingTheWindow()
+        Dim objCheck As New VersionCheck
+        Dim blnMonthly As Boolean = objCheck.GetMonthlyVersionCheck(False)
+        Dim objListener As New TcpListener(IPAddress.Loopback, intPort)
+        Dim frm As frmMain = ShowMainForm(New Application)
+        Try
+            objCheck.SetMonthlyVersionCheck(True)
+            SaveSetting(Application.ProductName, "VersionCheck", "LastCheck", Date.Today.AddMonths(-1).ToString("yyyy-MM-dd"))
+            objListener.Start()
+            Dim thrServer As Threading.Thread = AnswerWithAnError(objListener, 3000)
+            Dim objWatch As Stopwatch = Stopwatch.StartNew()
+            GetType(frmMain).GetField("ActivatedBefore", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(frm, False)
+            GetType(frmMain).GetMethod("frmMain_Activated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, New Object() {frm, EventArgs.Empty})
+            Assert.InRange(objWatch.ElapsedMilliseconds, 0, 2000)
+            Assert.True(thrServer.Join(10000))
+        Finally
+            objListener.Stop()
+            objCheck.SetMonthlyVersionCheck(blnMonthly)
+            frm.Close()
         End Try
     End Sub
 
