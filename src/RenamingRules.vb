@@ -18,8 +18,8 @@ Public Class Renaming
     ''' </summary>
     Public Enum CapitalizeNameMode
         NoChange
-        FirstLetter
         EveryWord
+        FirstWordOnly
     End Enum
 
     ''' <summary>
@@ -27,8 +27,8 @@ Public Class Renaming
     ''' </summary>
     Public Enum CaseMode
         NoChange
-        IgnoreCase
         RespectCase
+        IgnoreCase
     End Enum
 
     ''' <summary>
@@ -36,8 +36,8 @@ Public Class Renaming
     ''' </summary>
     Public Enum RenameRemixMode
         NoChange
-        ToRemix
-        ToEmpty
+        ToBrackets
+        ToParentheses
     End Enum
 
 #End Region
@@ -296,9 +296,9 @@ Public Class Renaming
         ' gives "a  -  b", which this step restores to "a - b".
         strMyFilename = Replace(strMyFilename, "  ", " ")
 
-        If intChangeCase = 1 Then
+        If intChangeCase = CapitalizeNameMode.EveryWord Then
             strMyFilename = ChangeToEveryWordUpper(strMyFilename, strSeparator)
-        ElseIf intChangeCase = 2 Then
+        ElseIf intChangeCase = CapitalizeNameMode.FirstWordOnly Then
             strMyFilename = ChangeToNormalCasing(strMyFilename, strSeparator)
         End If
         ' Must come after the case change. The "." pass capitalises the extension ("song.mp3"
@@ -307,12 +307,12 @@ Public Class Renaming
             strExt = StringUtilities.ExtractExtension(strMyFilename)
             strMyFilename = Left(strMyFilename, Len(strMyFilename) - Len(strExt)) & LCase(strExt)
         End If
-        ' Rules run after casing. With the case-sensitive setting (1), a rule only matches the
-        ' casing produced above. colRenamingRules must be filled by ReloadRenamingRules before
-        ' either rule setting is used.
-        If intUseRenamingRules = 1 Then ' Case sensitive
+        ' Rules run after casing. With RespectCase, a rule only matches the casing produced
+        ' above. colRenamingRules must be filled by ReloadRenamingRules before either rule
+        ' setting is used.
+        If intUseRenamingRules = CaseMode.RespectCase Then
             strMyFilename = ChangeToRenamingRules(strMyFilename, False)
-        ElseIf intUseRenamingRules = 2 Then ' Not case sensitive
+        ElseIf intUseRenamingRules = CaseMode.IgnoreCase Then
             strMyFilename = ChangeToRenamingRules(strMyFilename, True)
         End If
         Return StringUtilities.CheckPathEnding(strFilePath) & strMyFilename
@@ -622,10 +622,10 @@ Public Class Renaming
         End If
 
         Dim blnUseBracket As Boolean
-        If intChangeRemixes <> 0 Then
-            ' Only 1 means parentheses to brackets; any other value but 0 turns brackets into
-            ' parentheses, and 0 leaves them.
-            blnUseBracket = (intChangeRemixes = 1)
+        If intChangeRemixes <> RenameRemixMode.NoChange Then
+            ' Only ToBrackets means parentheses to brackets; any other value but NoChange turns
+            ' brackets into parentheses.
+            blnUseBracket = (intChangeRemixes = RenameRemixMode.ToBrackets)
             ' Each call converts at most one bracket pair, the one around the first match of its
             ' word.
             strMyNewName = ChangeRemixes(strMyNewName, blnUseBracket, "rmx")

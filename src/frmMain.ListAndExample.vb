@@ -433,7 +433,7 @@ Partial Friend Class frmMain
         Dim objID3Detection As ID3Detection
         Dim intChangeCase As Integer
         Dim intOnlyNthInstance As Integer
-        Dim intremixToBrackets As Integer
+        Dim intChangeRemixes As Integer
         Dim intUseRenamingRules As Integer
         Dim sbExample As System.Text.StringBuilder
         Dim strNewFileName As String
@@ -447,31 +447,27 @@ Partial Friend Class frmMain
             ' With the example menu item unchecked, no label is updated.
             If mnuToolsUseExample.Checked Then
 
-                ' Case mode is 0 for unchanged, 1 for capital every word, 2 for the other case
-                ' option.
                 If chkChangeCase.Checked Then
                     If rbtCapitalEveryWord.Checked Then
-                        intChangeCase = 1
+                        intChangeCase = Renaming.CapitalizeNameMode.EveryWord
                     Else
-                        intChangeCase = 2
+                        intChangeCase = Renaming.CapitalizeNameMode.FirstWordOnly
                     End If
                 Else
-                    intChangeCase = 0
+                    intChangeCase = Renaming.CapitalizeNameMode.NoChange
                 End If
 
-                ' Rule mode is 0 when rules are off, 1 when on, 2 when on with chkRenamingCase
-                ' checked.
                 If chkUseRenamingRules.Checked Then
                     If chkRenamingCase.Checked Then
-                        intUseRenamingRules = 2
+                        intUseRenamingRules = Renaming.CaseMode.IgnoreCase
                     Else
-                        intUseRenamingRules = 1
+                        intUseRenamingRules = Renaming.CaseMode.RespectCase
                     End If
                     'reload the rules here just in case we are playing with the file
                     'that we will need within the tool,
                     Ren.ReloadRenamingRules()
                 Else
-                    intUseRenamingRules = 0
+                    intUseRenamingRules = Renaming.CaseMode.NoChange
                 End If
 
                 sbExample = New StringBuilder
@@ -590,15 +586,14 @@ Partial Friend Class frmMain
                             strPreFileName = "C:\My Music\Full Albums\Roxette-look_sharp_(1990)-13 Look sharp (HeadDrum mix).mepg3"
                         End Try
 
-                        ' Remix mode is 0 for unchanged, 1 for brackets, 2 for parentheses.
                         If chkRenameChangeRemixes.Checked Then
                             If rbtRenameRemixToBrackets.Checked Then
-                                intremixToBrackets = 1
+                                intChangeRemixes = Renaming.RenameRemixMode.ToBrackets
                             Else
-                                intremixToBrackets = 2
+                                intChangeRemixes = Renaming.RenameRemixMode.ToParentheses
                             End If
                         Else
-                            intremixToBrackets = 0
+                            intChangeRemixes = Renaming.RenameRemixMode.NoChange
                         End If
 
                         Dim strPattern As String
@@ -610,7 +605,7 @@ Partial Friend Class frmMain
                             strPattern = String.Empty
                         End If
                         strNewFileName = Ren.NewFileFromFile(strPreFileName, chkUnderScoreToSpace.Checked, chkExtendMinus.Checked, intChangeCase, _
-                                                              chkLowercaseExtension.Checked, chkRenameForceToMP3.Checked, intUseRenamingRules, intremixToBrackets, chkRenameUseID3.Checked, strPattern)
+                                                              chkLowercaseExtension.Checked, chkRenameForceToMP3.Checked, intUseRenamingRules, intChangeRemixes, chkRenameUseID3.Checked, strPattern)
 
                         sbExample.Append("Example:")
                         sbExample.Append(vbNewLine)

@@ -81,9 +81,9 @@ Partial Class frmMain
             ' template is not read.
             If Me.chkUseRenamingRules.Checked = True Then
                 If Me.chkRenamingCase.Checked Then
-                    intUseRules = Renaming.CaseMode.RespectCase
-                Else
                     intUseRules = Renaming.CaseMode.IgnoreCase
+                Else
+                    intUseRules = Renaming.CaseMode.RespectCase
                 End If
 
                 'Reload renaming rules from template file
@@ -98,9 +98,9 @@ Partial Class frmMain
 
             If Me.chkChangeCase.Checked Then
                 If rbtCapitalEveryWord.Checked Then
-                    intCapitalize = Renaming.CapitalizeNameMode.FirstLetter
-                Else
                     intCapitalize = Renaming.CapitalizeNameMode.EveryWord
+                Else
+                    intCapitalize = Renaming.CapitalizeNameMode.FirstWordOnly
                 End If
             Else
                 intCapitalize = Renaming.CapitalizeNameMode.NoChange
@@ -188,9 +188,9 @@ Partial Class frmMain
 
             If Me.chkUseRenamingRules.Checked = True Then
                 If Me.chkRenamingCase.Checked Then
-                    intUseRules = Renaming.CaseMode.RespectCase
-                Else
                     intUseRules = Renaming.CaseMode.IgnoreCase
+                Else
+                    intUseRules = Renaming.CaseMode.RespectCase
                 End If
 
                 'Reload renaming rules from template file
@@ -205,9 +205,9 @@ Partial Class frmMain
 
             If Me.chkChangeCase.Checked Then
                 If Me.rbtCapitalEveryWord.Checked Then
-                    intCapitalize = Renaming.CapitalizeNameMode.FirstLetter
-                Else
                     intCapitalize = Renaming.CapitalizeNameMode.EveryWord
+                Else
+                    intCapitalize = Renaming.CapitalizeNameMode.FirstWordOnly
                 End If
             Else
                 intCapitalize = Renaming.CapitalizeNameMode.NoChange
@@ -283,9 +283,9 @@ Partial Class frmMain
 
             If Me.chkUseRenamingRules.Checked = True Then
                 If Me.chkRenamingCase.Checked Then
-                    intUseRules = Renaming.CaseMode.RespectCase
-                Else
                     intUseRules = Renaming.CaseMode.IgnoreCase
+                Else
+                    intUseRules = Renaming.CaseMode.RespectCase
                 End If
 
                 'Reload renaming rules from template file
@@ -300,9 +300,9 @@ Partial Class frmMain
 
             If Me.chkChangeCase.Checked Then
                 If Me.rbtCapitalEveryWord.Checked Then
-                    intCapitalize = Renaming.CapitalizeNameMode.FirstLetter
-                Else
                     intCapitalize = Renaming.CapitalizeNameMode.EveryWord
+                Else
+                    intCapitalize = Renaming.CapitalizeNameMode.FirstWordOnly
                 End If
             Else
                 intCapitalize = Renaming.CapitalizeNameMode.NoChange
@@ -391,9 +391,9 @@ Partial Class frmMain
 
             If Me.chkUseRenamingRules.Checked = True Then
                 If Me.chkRenamingCase.Checked Then
-                    intUseRules = Renaming.CaseMode.RespectCase
-                Else
                     intUseRules = Renaming.CaseMode.IgnoreCase
+                Else
+                    intUseRules = Renaming.CaseMode.RespectCase
                 End If
 
                 'Reload renaming rules from template file
@@ -408,9 +408,9 @@ Partial Class frmMain
 
             If Me.chkChangeCase.Checked Then
                 If Me.rbtCapitalEveryWord.Checked Then
-                    intCapitalize = Renaming.CapitalizeNameMode.FirstLetter
-                Else
                     intCapitalize = Renaming.CapitalizeNameMode.EveryWord
+                Else
+                    intCapitalize = Renaming.CapitalizeNameMode.FirstWordOnly
                 End If
             Else
                 intCapitalize = Renaming.CapitalizeNameMode.NoChange
@@ -418,9 +418,9 @@ Partial Class frmMain
 
             If Me.chkRenameChangeRemixes.Checked Then
                 If Me.rbtRenameRemixToBrackets.Checked Then
-                    intRenameRemixes = Renaming.RenameRemixMode.ToRemix
+                    intRenameRemixes = Renaming.RenameRemixMode.ToBrackets
                 Else
-                    intRenameRemixes = Renaming.RenameRemixMode.ToEmpty
+                    intRenameRemixes = Renaming.RenameRemixMode.ToParentheses
                 End If
             Else
                 intRenameRemixes = Renaming.RenameRemixMode.NoChange
@@ -559,9 +559,9 @@ Partial Class frmMain
 
             If Me.chkUseRenamingRules.Checked = True Then
                 If Me.chkRenamingCase.Checked Then
-                    intUseRules = Renaming.CaseMode.RespectCase
-                Else
                     intUseRules = Renaming.CaseMode.IgnoreCase
+                Else
+                    intUseRules = Renaming.CaseMode.RespectCase
                 End If
 
                 'Reload renaming rules from template file
@@ -576,9 +576,9 @@ Partial Class frmMain
 
             If Me.chkChangeCase.Checked Then
                 If Me.rbtCapitalEveryWord.Checked Then
-                    intCapitalize = Renaming.CapitalizeNameMode.FirstLetter
-                Else
                     intCapitalize = Renaming.CapitalizeNameMode.EveryWord
+                Else
+                    intCapitalize = Renaming.CapitalizeNameMode.FirstWordOnly
                 End If
             Else
                 intCapitalize = Renaming.CapitalizeNameMode.NoChange
@@ -690,9 +690,9 @@ Partial Class frmMain
 
             If Me.chkUseRenamingRules.Checked = True Then
                 If Me.chkRenamingCase.Checked Then
-                    intUseRules = Renaming.CaseMode.RespectCase
-                Else
                     intUseRules = Renaming.CaseMode.IgnoreCase
+                Else
+                    intUseRules = Renaming.CaseMode.RespectCase
                 End If
 
                 'Reload renaming rules from template file
@@ -707,9 +707,9 @@ Partial Class frmMain
 
             If Me.chkChangeCase.Checked Then
                 If Me.rbtCapitalEveryWord.Checked Then
-                    intCapitalize = Renaming.CapitalizeNameMode.FirstLetter
-                Else
                     intCapitalize = Renaming.CapitalizeNameMode.EveryWord
+                Else
+                    intCapitalize = Renaming.CapitalizeNameMode.FirstWordOnly
                 End If
             Else
                 intCapitalize = Renaming.CapitalizeNameMode.NoChange

@@ -40,12 +40,12 @@ Public Class RenamingTests
         ' parentheses to brackets around the remix.
         Assert.Equal("C:\My Music\Roxette - Look Sharp (1990) - 13 Look Sharp [Headdrum Mix].mp3", _
             Ren.NewFileFromFile("C:\My Music\Roxette-look_sharp_(1990)-13 Look sharp (HeadDrum mix).mepg3", True, True, _
-                Renaming.CapitalizeNameMode.FirstLetter, True, True, intNoRules, Renaming.RenameRemixMode.ToRemix, False, ""))
+                Renaming.CapitalizeNameMode.EveryWord, True, True, intNoRules, Renaming.RenameRemixMode.ToBrackets, False, ""))
         ' Only the first word and the words after the separator capitalised, and brackets back to
         ' parentheses.
         Assert.Equal("C:\My Music\Roxette - Look sharp (club mix).mp3", _
             Ren.NewFileFromFile("C:\My Music\roxette-LOOK SHARP [club MIX].MP3", False, True, _
-                Renaming.CapitalizeNameMode.EveryWord, True, False, intNoRules, Renaming.RenameRemixMode.ToEmpty, False, ""))
+                Renaming.CapitalizeNameMode.FirstWordOnly, True, False, intNoRules, Renaming.RenameRemixMode.ToParentheses, False, ""))
         ' Remixes left alone, and .mp3 forced onto a name with no extension.
         Assert.Equal("C:\My.Music\Roxette - The Look [Club Mix].mp3", _
             Ren.NewFileFromFile("C:\My.Music\Roxette - The Look [Club Mix]", False, False, intNoCase, False, True, intNoRules, Renaming.RenameRemixMode.NoChange, False, ""))
