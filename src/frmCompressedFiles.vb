@@ -76,7 +76,7 @@ Public Class frmCompressedFiles
 #End Region
 #Region " Loads / Saves "
 
-    Private Sub frmCompression_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCompressedFiles_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         ' Overwrites the designer's default texts with the stored commands.
         txtZip.Text = MyAppl.Uncompress.ZIP
         txtAce.Text = MyAppl.Uncompress.ACE

@@ -350,7 +350,7 @@ Partial Friend Class frmMain
         CreateFileFromDir(True)
     End Sub
 
-    Private Sub cmdSubdirStart_Click(sender As Object, e As EventArgs) Handles cmdSubdirRename.Click
+    Private Sub cmdSubdirRename_Click(sender As Object, e As EventArgs) Handles cmdSubdirRename.Click
         CreateFileFromSubDirLevels(False)
     End Sub
 
@@ -358,7 +358,7 @@ Partial Friend Class frmMain
         CreateFileFromSubDirLevels(True)
     End Sub
 
-    Private Sub cmdCreateDirStart_Click(sender As Object, e As EventArgs) Handles cmdCreateDirRename.Click
+    Private Sub cmdCreateDirRename_Click(sender As Object, e As EventArgs) Handles cmdCreateDirRename.Click
         CreateDirFromFile(False)
     End Sub
 
@@ -366,7 +366,7 @@ Partial Friend Class frmMain
         CreateDirFromFile(True)
     End Sub
 
-    Private Sub cmdRenameStart_Click(sender As Object, e As EventArgs) Handles cmdRenameRename.Click
+    Private Sub cmdRenameRename_Click(sender As Object, e As EventArgs) Handles cmdRenameRename.Click
         SimpleRenameFile(False)
     End Sub
 
