@@ -94,7 +94,7 @@ Friend Class ID3Detection
         ' is cut at the position GetSepPos returns for the surplus count, so both sides are
         ' compared from the same folder depth.
         If (Common.StringUtilities.GetPosNum(strFileName, "\") > intPosIDSlash) Then
-            strFileName = Microsoft.VisualBasic.Right(strFileName, Microsoft.VisualBasic.Len(strFileName) - Common.StringUtilities.GetSepPos(strFileName, "\", Common.StringUtilities.GetPosNum(strFileName, "\") - intPosIDSlash))
+            strFileName = Right(strFileName, Len(strFileName) - Common.StringUtilities.GetSepPos(strFileName, "\", Common.StringUtilities.GetPosNum(strFileName, "\") - intPosIDSlash))
 
         End If
 
@@ -111,7 +111,7 @@ Friend Class ID3Detection
         CreateMatrixFromFilenameAndID3Detection.Add(curCurrentRow)
 
         '/// check if is contained <Track> in the detectionstring
-        If Microsoft.VisualBasic.InStr(curCurrentRow.Column2, ID3Detection.ID3TagConst.Track) > 0 Then
+        If InStr(curCurrentRow.Column2, ID3Detection.ID3TagConst.Track) > 0 Then
             ' Track is handled before the generic split below. The number is located by
             ' testing candidates with IsNumeric, so the text on either side may contain the
             ' same separator. If no numeric candidate is found, the collection keeps its
@@ -126,10 +126,10 @@ Friend Class ID3Detection
             ' File name without the deleted portion of string 
             Dim strWorkingFileName As String = String.Empty
 
-            strBeforeTrack = Microsoft.VisualBasic.Left(curCurrentRow.Column2, Microsoft.VisualBasic.InStr(curCurrentRow.Column2, ID3Detection.ID3TagConst.Track) - 1)
+            strBeforeTrack = Left(curCurrentRow.Column2, InStr(curCurrentRow.Column2, ID3Detection.ID3TagConst.Track) - 1)
             ' Text after the tag. For example, "A<Track>B" gives 9 - 2 - 7 + 1 = 1 character,
             ' "B".
-            strAfterTrack = Microsoft.VisualBasic.Right(curCurrentRow.Column2, Microsoft.VisualBasic.Len(curCurrentRow.Column2) - Microsoft.VisualBasic.InStr(curCurrentRow.Column2, ID3Detection.ID3TagConst.Track) - Microsoft.VisualBasic.Len(ID3Detection.ID3TagConst.Track) + 1)
+            strAfterTrack = Right(curCurrentRow.Column2, Len(curCurrentRow.Column2) - InStr(curCurrentRow.Column2, ID3Detection.ID3TagConst.Track) - Len(ID3Detection.ID3TagConst.Track) + 1)
 
             ' There are three layouts: Track first in the format, Track last, or Track between
             ' other text. In the first layout strStringToRemove stays empty, and in the second
@@ -137,19 +137,19 @@ Friend Class ID3Detection
             If strBeforeTrack = "" Then
                 ' Extract string before first other ID tag
                 '/////////////////////////////////////////////
-                strEndBefore = Microsoft.VisualBasic.Left(strAfterTrack, Microsoft.VisualBasic.InStr(strAfterTrack, FindFirstTag(strAfterTrack)) - 1)
+                strEndBefore = Left(strAfterTrack, InStr(strAfterTrack, FindFirstTag(strAfterTrack)) - 1)
 
                 ' Extract string portion before the string that follows the track
                 '////////////////////////////////////////////////////////////////
-                strWorkingFileName = Microsoft.VisualBasic.Left(curCurrentRow.Column1, Microsoft.VisualBasic.InStr(curCurrentRow.Column1, strEndBefore) - 1)
+                strWorkingFileName = Left(curCurrentRow.Column1, InStr(curCurrentRow.Column1, strEndBefore) - 1)
 
             ElseIf strAfterTrack = "" Then
                 '' Extract string approaching track tag
                 ''///////////////////////////////////////////////////////////////////////////////////////////////////////////////
-                strStringToRemove = Microsoft.VisualBasic.Right(strBeforeTrack, Microsoft.VisualBasic.Len(strBeforeTrack) - (Microsoft.VisualBasic.InStr(strBeforeTrack, FindLastTag(strBeforeTrack)) + Microsoft.VisualBasic.Len(FindLastTag(strBeforeTrack))) + 1)
+                strStringToRemove = Right(strBeforeTrack, Len(strBeforeTrack) - (InStr(strBeforeTrack, FindLastTag(strBeforeTrack)) + Len(FindLastTag(strBeforeTrack))) + 1)
                 ' Extract string portion eliminating the string to remove
                 '////////////////////////////////////////////////////////////////
-                strWorkingFileName = Microsoft.VisualBasic.Right(curCurrentRow.Column1, Microsoft.VisualBasic.Len(curCurrentRow.Column1) - Microsoft.VisualBasic.InStr(curCurrentRow.Column1, strStringToRemove) - Microsoft.VisualBasic.Len(strStringToRemove) + 1)
+                strWorkingFileName = Right(curCurrentRow.Column1, Len(curCurrentRow.Column1) - InStr(curCurrentRow.Column1, strStringToRemove) - Len(strStringToRemove) + 1)
 
             Else
                 Dim strFirstTag As String
@@ -160,7 +160,7 @@ Friend Class ID3Detection
                 ' When no tag precedes Track, the whole text before it is treated as the
                 ' separator.
                 If strLastTag <> "" Then
-                    strStringToRemove = Microsoft.VisualBasic.Right(strBeforeTrack, Microsoft.VisualBasic.Len(strBeforeTrack) - Microsoft.VisualBasic.InStr(strBeforeTrack, strLastTag) - Microsoft.VisualBasic.Len(strLastTag) + 1)
+                    strStringToRemove = Right(strBeforeTrack, Len(strBeforeTrack) - InStr(strBeforeTrack, strLastTag) - Len(strLastTag) + 1)
                 Else
                     strStringToRemove = strBeforeTrack
                 End If
@@ -170,14 +170,14 @@ Friend Class ID3Detection
                 ' When no tag follows Track, the whole text after it is treated as the literal
                 ' that ends the number.
                 If strFirstTag <> "" Then
-                    strEndBefore = Microsoft.VisualBasic.Left(strAfterTrack, Microsoft.VisualBasic.InStr(strAfterTrack, strFirstTag) - 1)
+                    strEndBefore = Left(strAfterTrack, InStr(strAfterTrack, strFirstTag) - 1)
                 Else
                     strEndBefore = strAfterTrack
                 End If
 
                 ' Extract string before first other ID tag
                 '/////////////////////////////////////////////
-                lngPos = Microsoft.VisualBasic.InStrRev(curCurrentRow.Column1, strEndBefore, -1)
+                lngPos = InStrRev(curCurrentRow.Column1, strEndBefore, -1)
 
                 ' The following literal must not start at position 1, so that a candidate
                 ' value can fit before it. An InStrRev start of -1 searches from the end of
@@ -185,8 +185,8 @@ Friend Class ID3Detection
                 If lngPos > 1 Then
                     ' lngPos2 ends up on the first character after the preceding literal,
                     ' which is where the candidate track begins.
-                    lngPos2 = Microsoft.VisualBasic.InStrRev(curCurrentRow.Column1, strStringToRemove, lngPos - 1)
-                    If lngPos2 > 0 Then lngPos2 = lngPos2 + Microsoft.VisualBasic.Len(strStringToRemove)
+                    lngPos2 = InStrRev(curCurrentRow.Column1, strStringToRemove, lngPos - 1)
+                    If lngPos2 > 0 Then lngPos2 = lngPos2 + Len(strStringToRemove)
                 End If
 
                 ' Walks right to left, one separator pair at a time, until the text between
@@ -196,18 +196,18 @@ Friend Class ID3Detection
                 While lngPos > 0 And lngPos2 > 0
                     ' Extract string portion eliminating the string to remove
                     ''////////////////////////////////////////////////////////////////
-                    strWorkingFileName = Microsoft.VisualBasic.Mid(curCurrentRow.Column1, lngPos2, lngPos - lngPos2)
+                    strWorkingFileName = Mid(curCurrentRow.Column1, lngPos2, lngPos - lngPos2)
 
-                    If Microsoft.VisualBasic.IsNumeric(strWorkingFileName) Then
+                    If IsNumeric(strWorkingFileName) Then
                         Exit While
                     End If
 
-                    lngPos = Microsoft.VisualBasic.InStrRev(curCurrentRow.Column1, strEndBefore, lngPos2 - 1)
+                    lngPos = InStrRev(curCurrentRow.Column1, strEndBefore, lngPos2 - 1)
                     ' A literal at position 1 leaves no room for a candidate, which ends the loop.
                     lngPos2 = 0
                     If lngPos > 1 Then
-                        lngPos2 = Microsoft.VisualBasic.InStrRev(curCurrentRow.Column1, strStringToRemove, lngPos - 1)
-                        If lngPos2 > 0 Then lngPos2 = lngPos2 + Microsoft.VisualBasic.Len(strStringToRemove)
+                        lngPos2 = InStrRev(curCurrentRow.Column1, strStringToRemove, lngPos - 1)
+                        If lngPos2 > 0 Then lngPos2 = lngPos2 + Len(strStringToRemove)
                     End If
                 End While
 
@@ -215,14 +215,14 @@ Friend Class ID3Detection
 
             ' Check track number
             '//////////////////////////////////////////
-            If Microsoft.VisualBasic.IsNumeric(strWorkingFileName) Then
+            If IsNumeric(strWorkingFileName) Then
                 ' Splits the row into three rows. For example, "<Artist> - <Track> - <Title>"
                 ' against "Foo - Bar - 03 - Song" gives ("Foo - Bar","<Artist>"),
                 ' ("03","<Track>") and ("Song","<Title>"). The " - " inside the artist stays
                 ' because the track was located first.
                 strFileName = curCurrentRow.Column1
-                curCurrentRow.Column2 = Microsoft.VisualBasic.Left(strBeforeTrack, Microsoft.VisualBasic.Len(strBeforeTrack) - Microsoft.VisualBasic.Len(strStringToRemove))
-                curCurrentRow.Column1 = Microsoft.VisualBasic.Left(strFileName, Microsoft.VisualBasic.InStr(strFileName, strStringToRemove & strWorkingFileName & strEndBefore) - 1)
+                curCurrentRow.Column2 = Left(strBeforeTrack, Len(strBeforeTrack) - Len(strStringToRemove))
+                curCurrentRow.Column1 = Left(strFileName, InStr(strFileName, strStringToRemove & strWorkingFileName & strEndBefore) - 1)
 
                 curNewManualRow = New TwoCloumnsRow()
                 curNewManualRow.Column1 = strWorkingFileName
@@ -232,8 +232,8 @@ Friend Class ID3Detection
                 CreateMatrixFromFilenameAndID3Detection.Add(curNewManualRow, , , 1)
 
                 curNewManualRow = New TwoCloumnsRow()
-                curNewManualRow.Column1 = Microsoft.VisualBasic.Right(strFileName, Microsoft.VisualBasic.Len(strFileName) - Microsoft.VisualBasic.Len(curCurrentRow.Column1 & strStringToRemove & strWorkingFileName & strEndBefore))
-                curNewManualRow.Column2 = Microsoft.VisualBasic.Right(strAfterTrack, Microsoft.VisualBasic.Len(strAfterTrack) - Microsoft.VisualBasic.Len(strEndBefore))
+                curNewManualRow.Column1 = Right(strFileName, Len(strFileName) - Len(curCurrentRow.Column1 & strStringToRemove & strWorkingFileName & strEndBefore))
+                curNewManualRow.Column2 = Right(strAfterTrack, Len(strAfterTrack) - Len(strEndBefore))
                 ' With Track first or last in the format, the row before or after it is empty and
                 ' is left out.
                 If curNewManualRow.Column1 & curNewManualRow.Column2 <> "" Then CreateMatrixFromFilenameAndID3Detection.Add(curNewManualRow, , , 2)
@@ -255,25 +255,25 @@ Friend Class ID3Detection
             ' search the first tag
             TagFound = FindFirstTag(curCurrentRow.Column2)
             ' search the next tag
-            NextTagFound = FindFirstTag(curCurrentRow.Column2, Microsoft.VisualBasic.InStr(curCurrentRow.Column2, TagFound))
+            NextTagFound = FindFirstTag(curCurrentRow.Column2, InStr(curCurrentRow.Column2, TagFound))
 
             If NextTagFound <> "" Then
                 ' Extract content between the current and the next tag
-                lngStartPos = Microsoft.VisualBasic.InStr(curCurrentRow.Column2, TagFound) + Microsoft.VisualBasic.Len(TagFound)
-                lngEndPos = Microsoft.VisualBasic.InStr(curCurrentRow.Column2, NextTagFound)
+                lngStartPos = InStr(curCurrentRow.Column2, TagFound) + Len(TagFound)
+                lngEndPos = InStr(curCurrentRow.Column2, NextTagFound)
                 ' For example, "<Artist> - <Title>" gives a start of 9 and a next-tag position
                 ' of 12, so the separator is " - " (Mid from 9, length 3).
-                strTagContent = Microsoft.VisualBasic.Mid(curCurrentRow.Column2, lngStartPos, lngEndPos - lngStartPos)
+                strTagContent = Mid(curCurrentRow.Column2, lngStartPos, lngEndPos - lngStartPos)
 
                 ' Split filename and ID3 string detection
-                arrStringsID3Info = Microsoft.VisualBasic.Split(curCurrentRow.Column2, strTagContent, 2)
+                arrStringsID3Info = Split(curCurrentRow.Column2, strTagContent, 2)
 
                 ' If the separator is empty (two tags side by side) or missing from the file name,
                 ' the row keeps two tags in Column2. AllTagsAreValid then rejects it, so the whole
                 ' format fails.
-                If strTagContent <> "" AndAlso Microsoft.VisualBasic.InStr(curCurrentRow.Column1, strTagContent) > 0 Then
+                If strTagContent <> "" AndAlso InStr(curCurrentRow.Column1, strTagContent) > 0 Then
                     ' Split file name to detect ID3 tags
-                    arrStringsFilename = Microsoft.VisualBasic.Split(curCurrentRow.Column1, strTagContent, 2)
+                    arrStringsFilename = Split(curCurrentRow.Column1, strTagContent, 2)
 
                     ' Modify old row
                     curCurrentRow.Column1 = arrStringsFilename(0)
@@ -296,7 +296,7 @@ Friend Class ID3Detection
                 ' Takes everything after the first Len(TagFound) characters. This equals the
                 ' trailing literal only when the row starts with its tag, for example
                 ' "<Title>]" gives "]". A row with no tag uses its whole format text.
-                strTrimString = Microsoft.VisualBasic.Mid(curCurrentRow.Column2, Microsoft.VisualBasic.Len(TagFound) + 1, Microsoft.VisualBasic.Len(curCurrentRow.Column2) - Microsoft.VisualBasic.Len(TagFound))
+                strTrimString = Mid(curCurrentRow.Column2, Len(TagFound) + 1, Len(curCurrentRow.Column2) - Len(TagFound))
 
                 ' Trim filename and detection
                 curCurrentRow.Column1 = Common.StringUtilities.RTrimText(curCurrentRow.Column1, strTrimString)
@@ -408,59 +408,59 @@ Friend Class ID3Detection
         ' intStartPos is ignored. Each tag type is found only by its first occurrence, so a
         ' repeated tag is never returned as the next one. Matching ignores case
         ' (CompareMethod.Text).
-        intMinPos = Microsoft.VisualBasic.Len(strCompleteString)
+        intMinPos = Len(strCompleteString)
 
-        intCurPos = Microsoft.VisualBasic.InStr(strCompleteString, ID3TagConst.Album, CompareMethod.Text)
+        intCurPos = InStr(strCompleteString, ID3TagConst.Album, CompareMethod.Text)
         If intCurPos < intMinPos And intCurPos > intStartPos Then
             intMinPos = intCurPos
             strNextTag = ID3TagConst.Album
         End If
-        intCurPos = Microsoft.VisualBasic.InStr(strCompleteString, ID3TagConst.Artist, CompareMethod.Text)
+        intCurPos = InStr(strCompleteString, ID3TagConst.Artist, CompareMethod.Text)
         If intCurPos < intMinPos And intCurPos > intStartPos Then
             intMinPos = intCurPos
             strNextTag = ID3TagConst.Artist
         End If
-        intCurPos = Microsoft.VisualBasic.InStr(strCompleteString, ID3TagConst.Comment, CompareMethod.Text)
+        intCurPos = InStr(strCompleteString, ID3TagConst.Comment, CompareMethod.Text)
         If intCurPos < intMinPos And intCurPos > intStartPos Then
             intMinPos = intCurPos
             strNextTag = ID3TagConst.Comment
         End If
-        intCurPos = Microsoft.VisualBasic.InStr(strCompleteString, ID3TagConst.Composer, CompareMethod.Text)
+        intCurPos = InStr(strCompleteString, ID3TagConst.Composer, CompareMethod.Text)
         If intCurPos < intMinPos And intCurPos > intStartPos Then
             intMinPos = intCurPos
             strNextTag = ID3TagConst.Composer
         End If
-        intCurPos = Microsoft.VisualBasic.InStr(strCompleteString, ID3TagConst.Copyright, CompareMethod.Text)
+        intCurPos = InStr(strCompleteString, ID3TagConst.Copyright, CompareMethod.Text)
         If intCurPos < intMinPos And intCurPos > intStartPos Then
             intMinPos = intCurPos
             strNextTag = ID3TagConst.Copyright
         End If
-        intCurPos = Microsoft.VisualBasic.InStr(strCompleteString, ID3TagConst.EncodedBy, CompareMethod.Text)
+        intCurPos = InStr(strCompleteString, ID3TagConst.EncodedBy, CompareMethod.Text)
         If intCurPos < intMinPos And intCurPos > intStartPos Then
             intMinPos = intCurPos
             strNextTag = ID3TagConst.EncodedBy
         End If
-        intCurPos = Microsoft.VisualBasic.InStr(strCompleteString, ID3TagConst.OriginalArtist, CompareMethod.Text)
+        intCurPos = InStr(strCompleteString, ID3TagConst.OriginalArtist, CompareMethod.Text)
         If intCurPos < intMinPos And intCurPos > intStartPos Then
             intMinPos = intCurPos
             strNextTag = ID3TagConst.OriginalArtist
         End If
-        intCurPos = Microsoft.VisualBasic.InStr(strCompleteString, ID3TagConst.Title, CompareMethod.Text)
+        intCurPos = InStr(strCompleteString, ID3TagConst.Title, CompareMethod.Text)
         If intCurPos < intMinPos And intCurPos > intStartPos Then
             intMinPos = intCurPos
             strNextTag = ID3TagConst.Title
         End If
-        intCurPos = Microsoft.VisualBasic.InStr(strCompleteString, ID3TagConst.Track, CompareMethod.Text)
+        intCurPos = InStr(strCompleteString, ID3TagConst.Track, CompareMethod.Text)
         If intCurPos < intMinPos And intCurPos > intStartPos Then
             intMinPos = intCurPos
             strNextTag = ID3TagConst.Track
         End If
-        intCurPos = Microsoft.VisualBasic.InStr(strCompleteString, ID3TagConst.URL, CompareMethod.Text)
+        intCurPos = InStr(strCompleteString, ID3TagConst.URL, CompareMethod.Text)
         If intCurPos < intMinPos And intCurPos > intStartPos Then
             intMinPos = intCurPos
             strNextTag = ID3TagConst.URL
         End If
-        intCurPos = Microsoft.VisualBasic.InStr(strCompleteString, ID3TagConst.Year, CompareMethod.Text)
+        intCurPos = InStr(strCompleteString, ID3TagConst.Year, CompareMethod.Text)
         If intCurPos < intMinPos And intCurPos > intStartPos Then
             intMinPos = intCurPos
             strNextTag = ID3TagConst.Year
@@ -485,57 +485,57 @@ Friend Class ID3Detection
 
         intMaxPos = 0
 
-        intCurPos = Microsoft.VisualBasic.InStr(strCompleteString, ID3TagConst.Album, CompareMethod.Text)
+        intCurPos = InStr(strCompleteString, ID3TagConst.Album, CompareMethod.Text)
         If intCurPos > intMaxPos And intCurPos < intEndPos Then
             intMaxPos = intCurPos
             strNextTag = ID3TagConst.Album
         End If
-        intCurPos = Microsoft.VisualBasic.InStr(strCompleteString, ID3TagConst.Artist, CompareMethod.Text)
+        intCurPos = InStr(strCompleteString, ID3TagConst.Artist, CompareMethod.Text)
         If intCurPos > intMaxPos And intCurPos < intEndPos Then
             intMaxPos = intCurPos
             strNextTag = ID3TagConst.Artist
         End If
-        intCurPos = Microsoft.VisualBasic.InStr(strCompleteString, ID3TagConst.Comment, CompareMethod.Text)
+        intCurPos = InStr(strCompleteString, ID3TagConst.Comment, CompareMethod.Text)
         If intCurPos > intMaxPos And intCurPos < intEndPos Then
             intMaxPos = intCurPos
             strNextTag = ID3TagConst.Comment
         End If
-        intCurPos = Microsoft.VisualBasic.InStr(strCompleteString, ID3TagConst.Composer, CompareMethod.Text)
+        intCurPos = InStr(strCompleteString, ID3TagConst.Composer, CompareMethod.Text)
         If intCurPos > intMaxPos And intCurPos < intEndPos Then
             intMaxPos = intCurPos
             strNextTag = ID3TagConst.Composer
         End If
-        intCurPos = Microsoft.VisualBasic.InStr(strCompleteString, ID3TagConst.Copyright, CompareMethod.Text)
+        intCurPos = InStr(strCompleteString, ID3TagConst.Copyright, CompareMethod.Text)
         If intCurPos > intMaxPos And intCurPos < intEndPos Then
             intMaxPos = intCurPos
             strNextTag = ID3TagConst.Copyright
         End If
-        intCurPos = Microsoft.VisualBasic.InStr(strCompleteString, ID3TagConst.EncodedBy, CompareMethod.Text)
+        intCurPos = InStr(strCompleteString, ID3TagConst.EncodedBy, CompareMethod.Text)
         If intCurPos > intMaxPos And intCurPos < intEndPos Then
             intMaxPos = intCurPos
             strNextTag = ID3TagConst.EncodedBy
         End If
-        intCurPos = Microsoft.VisualBasic.InStr(strCompleteString, ID3TagConst.OriginalArtist, CompareMethod.Text)
+        intCurPos = InStr(strCompleteString, ID3TagConst.OriginalArtist, CompareMethod.Text)
         If intCurPos > intMaxPos And intCurPos < intEndPos Then
             intMaxPos = intCurPos
             strNextTag = ID3TagConst.OriginalArtist
         End If
-        intCurPos = Microsoft.VisualBasic.InStr(strCompleteString, ID3TagConst.Title, CompareMethod.Text)
+        intCurPos = InStr(strCompleteString, ID3TagConst.Title, CompareMethod.Text)
         If intCurPos > intMaxPos And intCurPos < intEndPos Then
             intMaxPos = intCurPos
             strNextTag = ID3TagConst.Title
         End If
-        intCurPos = Microsoft.VisualBasic.InStr(strCompleteString, ID3TagConst.Track, CompareMethod.Text)
+        intCurPos = InStr(strCompleteString, ID3TagConst.Track, CompareMethod.Text)
         If intCurPos > intMaxPos And intCurPos < intEndPos Then
             intMaxPos = intCurPos
             strNextTag = ID3TagConst.Track
         End If
-        intCurPos = Microsoft.VisualBasic.InStr(strCompleteString, ID3TagConst.URL, CompareMethod.Text)
+        intCurPos = InStr(strCompleteString, ID3TagConst.URL, CompareMethod.Text)
         If intCurPos > intMaxPos And intCurPos < intEndPos Then
             intMaxPos = intCurPos
             strNextTag = ID3TagConst.URL
         End If
-        intCurPos = Microsoft.VisualBasic.InStr(strCompleteString, ID3TagConst.Year, CompareMethod.Text)
+        intCurPos = InStr(strCompleteString, ID3TagConst.Year, CompareMethod.Text)
         If intCurPos > intMaxPos And intCurPos < intEndPos Then
             intMaxPos = intCurPos
             strNextTag = ID3TagConst.Year

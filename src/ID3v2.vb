@@ -125,14 +125,14 @@ Public Class ID3v2
                 Return True
             End If
             'Tag exists in file
-            Dim strNewID33 = CreateNewID3String(id3NewTag)
+            Dim strNewTag = CreateNewID3String(id3NewTag)
             'Get the file size in bytes
             fiFileInfo = New System.IO.FileInfo(strFile)
-            Dim strLast2 As String = FU.GetLastBytesFromFile(strFile, CInt(fiFileInfo.Length))
+            Dim strMP3Data As String = FU.GetLastBytesFromFile(strFile, CInt(fiFileInfo.Length))
             ' Only the old tag is removed, using the size in its own header, so the audio data
             ' after it is kept.
-            strLast2 = RemoveID3TagFromMP3String(strLast2)
-            FU.WriteBytesToFile(strFile, strNewID33 + strLast2)
+            strMP3Data = RemoveID3TagFromMP3String(strMP3Data)
+            FU.WriteBytesToFile(strFile, strNewTag + strMP3Data)
             Return True
         Catch
             ' Any failure returns False.
@@ -155,7 +155,7 @@ Public Class ID3v2
         ' 2*128+1 = 257. It excludes the 10-byte header, so the header plus 257 bytes are dropped
         ' from the front.
         Dim intOldID3Length = NumberUtilities.NBitByteStringToLong(Mid(strMP3Data, 7, 4), 7)
-        RemoveID3TagFromMP3String = Microsoft.VisualBasic.Right(strMP3Data, CInt(Microsoft.VisualBasic.Len(strMP3Data)) - (intOldID3Length + 10))
+        RemoveID3TagFromMP3String = Right(strMP3Data, Len(strMP3Data) - (intOldID3Length + 10))
     End Function
 
     Private Function GetID3v2Info(ByVal p_strFileName As String) As ID3v2Tag
@@ -167,7 +167,7 @@ Public Class ID3v2
         Dim strID3V2String As String
 
         Dim strFirstBytes As String = FU.GetFirstBytesFromFile(p_strFileName, 10)
-        If Microsoft.VisualBasic.Left(strFirstBytes, 3) = "ID3" Then
+        If Left(strFirstBytes, 3) = "ID3" Then
             ' Any other major version leaves version at its default, Version220.
             Select Case Asc(Mid(strFirstBytes, 4, 1))
                 Case 2
@@ -180,10 +180,10 @@ Public Class ID3v2
             ' The frame names are kept in a class field. They are only reset when a header is
             ' found, but an empty tag string makes every field come back empty.
             InitID3TagNames(id3V2.version)
-            intMP3ID3Size = NumberUtilities.NBitByteStringToLong(Microsoft.VisualBasic.Mid(strFirstBytes, 7, 4), 7)
+            intMP3ID3Size = NumberUtilities.NBitByteStringToLong(Mid(strFirstBytes, 7, 4), 7)
             ' Reads the header plus the tag body, then keeps only the body.
             strID3V2String = FU.GetFirstBytesFromFile(p_strFileName, 10 + intMP3ID3Size)
-            strID3V2String = Microsoft.VisualBasic.Right(strID3V2String, intMP3ID3Size)
+            strID3V2String = Right(strID3V2String, intMP3ID3Size)
         Else
             strID3V2String = ""
         End If
@@ -267,7 +267,7 @@ Public Class ID3v2
                 End If
                 ' A track such as "3/12" is reduced to "3".
                 If strID3Name = m_ID3TagNames.Track AndAlso InStr(strValue, "/") > 0 Then
-                    strValue = Microsoft.VisualBasic.Left(strValue, CInt(InStr(strValue, "/")) - 1)
+                    strValue = Left(strValue, InStr(strValue, "/") - 1)
                 End If
                 Return Trim(strValue)
             Else
@@ -382,26 +382,25 @@ Public Class ID3v2
 
     Private Function CreateNewTagString(ByRef strTAGName As String, _
                                        ByRef strID3TagValue As String) As String
-        Dim NewLen As String
-        Dim NewLenB As String
+        Dim strFrameSize As String
+        Dim strFlagByte As String
         Dim strTemp As String
         ' The frame size counts the encoding byte, the value and its closing null: "Rock" gives 6.
         ' Unlike the tag size it uses all 8 bits per byte.
-        NewLen = NumberUtilities.LongToBytestring(Len(strID3TagValue & vbNullChar) + 1, 4, 8)
+        strFrameSize = NumberUtilities.LongToBytestring(Len(strID3TagValue & vbNullChar) + 1, 4, 8)
         'Convert the ID3 tags to there byte string values
         'Fix,  some MP3 players expect
         'File Encoders should be set to an unusual character like the @ symbol (Chr(64)))
         If Not strTAGName = "TENC" Then
             ' This byte lands in the first frame flag byte; only TENC frames get "@" there.
-            NewLenB = vbNullChar
+            strFlagByte = vbNullChar
         Else
-            NewLenB = "@"
+            strFlagByte = "@"
         End If
-        strTemp = ""
-        strTemp = strTemp & strTAGName
-        strTemp = strTemp & NewLen
+        strTemp = strTAGName
+        strTemp = strTemp & strFrameSize
         ' This writes the second flag byte and then a zero text encoding byte ahead of the value.
-        strTemp = strTemp & NewLenB + vbNullChar + vbNullChar
+        strTemp = strTemp & strFlagByte + vbNullChar + vbNullChar
         strTemp = strTemp & strID3TagValue & vbNullChar
         Return strTemp
     End Function

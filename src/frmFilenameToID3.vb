@@ -24,7 +24,7 @@ Partial Public Class frmFilenameToID3
         sb.Append(s.Substring(0, i))
         ' Inserts the tag at the caret, so text "A - B" with caret 4 and Title gives "A -
         ' <Title>B". With no tag selected only "<>" is inserted.
-        sb.Append("" & "<") : sb.Append(lstID3Tags.SelectedItem) : sb.Append(">")
+        sb.Append("<") : sb.Append(lstID3Tags.SelectedItem) : sb.Append(">")
         sb.Append(s.Substring(i, s.Length - i))
         txtID3Format.Text = sb.ToString
     End Sub

@@ -779,7 +779,7 @@ Partial Friend Class frmMain
         Application.DoEvents()
     End Sub
 
-    Public Function AddFilesToCollection(ByVal p_lvwListView As ListView) As Microsoft.VisualBasic.Collection
+    Public Function AddFilesToCollection(ByVal p_lvwListView As ListView) As Collection
         ' Items are added without a key, so duplicate paths are kept. The order follows the list
         ' as displayed.
         Dim objCollection As New Collection()
