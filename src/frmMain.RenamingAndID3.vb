@@ -5,10 +5,6 @@ Imports ElraVan.Common
 Partial Class frmMain
     Inherits System.Windows.Forms.Form
 
-    'Application variable
-
-    'Renaming class
-
     ''' <summary>
     ''' Rename writes the generated tags, Preview only lists them, and ReadCurrent lists the tags
     ''' already stored in each file.
